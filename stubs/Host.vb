@@ -5,20 +5,24 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Autodesk.AutoCAD.Runtime
 
-Module Host
+Public Module Host
     <STAThread()>
     Sub Main(ByVal args() As String)
-        For Each t As Type In Assembly.LoadFrom(args(0)).GetTypes()
-            For Each m As MethodInfo In t.GetMethods()
-                Dim command As CommandMethodAttribute = Attribute.GetCustomAttribute(m, GetType(CommandMethodAttribute))
-                If command IsNot Nothing AndAlso command.GlobalName = args(1) Then
-                    m.Invoke(If(m.IsStatic, Nothing, Activator.CreateInstance(t)), Nothing)
-                End If
-            Next
-        Next
+        RunCommand(Assembly.LoadFrom(args(0)), args(1))
         AddHandler Application.Idle, Sub()
                                          If Application.OpenForms.Count = 0 Then Application.ExitThread()
                                      End Sub
         Application.Run()
+    End Sub
+
+    Public Sub RunCommand(ByVal plugIn As Assembly, ByVal name As String)
+        For Each t As Type In plugIn.GetTypes()
+            For Each m As MethodInfo In t.GetMethods()
+                Dim command As CommandMethodAttribute = Attribute.GetCustomAttribute(m, GetType(CommandMethodAttribute))
+                If command IsNot Nothing AndAlso command.GlobalName = name Then
+                    m.Invoke(If(m.IsStatic, Nothing, Activator.CreateInstance(t)), Nothing)
+                End If
+            Next
+        Next
     End Sub
 End Module

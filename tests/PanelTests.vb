@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports Autodesk.AutoCAD.Runtime
 Imports ClassLibrary1
 
 ' Each test opens the panel as the start does: the command list under its fixed name in the
@@ -54,12 +53,7 @@ Public Class PanelTests
     <Fact>
     Public Sub StartCommandOpensThePanel()
         IO.File.WriteAllText(ListFile, "绘图")
-        For Each t As Type In GetType(CADCASSMB).Assembly.GetTypes()
-            For Each m As MethodInfo In t.GetMethods()
-                Dim command As CommandMethodAttribute = Attribute.GetCustomAttribute(m, GetType(CommandMethodAttribute))
-                If command IsNot Nothing AndAlso command.GlobalName = "CADCASSMB" Then m.Invoke(Activator.CreateInstance(t), Nothing)
-            Next
-        Next
+        Host.RunCommand(GetType(CADCASSMB).Assembly, "CADCASSMB")
         Assert.Single(Application.OpenForms.OfType(Of CADCASSMB).Where(Function(f) f.Visible))
     End Sub
 
