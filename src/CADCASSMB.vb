@@ -59,15 +59,14 @@ Public Class CADCASSMB
             ' Lines with two or more hyphens match neither branch and are skipped.
             If st.Split("-"c).Length = 1 Then
                 TreeView1.Nodes.Add(st)
-                ' This sets the tree-wide default image index, not the image of the node just
-                ' added.
-                TreeView1.ImageIndex = 0
+                ' Groups show image 0 and commands image 1.
+                TreeView1.Nodes.Item(i + 1).ImageIndex = 0
                 i = 1 + i
             ElseIf st.Split("-"c).Length = 2 Then
                 ' A command is attached to the group at index i, so the file has to list a group
                 ' before its first command; i starts at -1 and the first group makes it 0.
                 TreeView1.Nodes.Item(i).Nodes.Add(st)
-                TreeView1.ImageIndex = 1
+                TreeView1.Nodes.Item(i).LastNode.ImageIndex = 1
             End If
             st = sr.ReadLine
 
