@@ -27,7 +27,7 @@ Partial Class CADCASSMB
         Me.TreeView1 = New System.Windows.Forms.TreeView
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.全部展开ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.全部ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.全部折叠ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.退出ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
@@ -60,7 +60,7 @@ Partial Class CADCASSMB
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.全部展开ToolStripMenuItem, Me.全部ToolStripMenuItem, Me.颜色配置ToolStripMenuItem, Me.退出ToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.全部展开ToolStripMenuItem, Me.全部折叠ToolStripMenuItem, Me.颜色配置ToolStripMenuItem, Me.退出ToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(153, 114)
         '
@@ -70,11 +70,11 @@ Partial Class CADCASSMB
         Me.全部展开ToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.全部展开ToolStripMenuItem.Text = "全部展开"
         '
-        '全部ToolStripMenuItem
+        '全部折叠ToolStripMenuItem
         '
-        Me.全部ToolStripMenuItem.Name = "全部ToolStripMenuItem"
-        Me.全部ToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.全部ToolStripMenuItem.Text = "全部折叠"
+        Me.全部折叠ToolStripMenuItem.Name = "全部折叠ToolStripMenuItem"
+        Me.全部折叠ToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.全部折叠ToolStripMenuItem.Text = "全部折叠"
         '
         '退出ToolStripMenuItem
         '
@@ -191,7 +191,7 @@ Partial Class CADCASSMB
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents 全部展开ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 全部ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全部折叠ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 退出ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label

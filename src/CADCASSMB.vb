@@ -182,7 +182,7 @@ Public Class CADCASSMB
         Me.TreeView1.ExpandAll()
     End Sub
 
-    Private Sub 全部ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全部ToolStripMenuItem.Click
+    Private Sub 全部折叠ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全部折叠ToolStripMenuItem.Click
         Me.TreeView1.CollapseAll()
     End Sub
 #End Region
