@@ -19,15 +19,15 @@ Public Class CADCASSMB
     Dim m_stPTStart As Point
     Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         '树状菜单点击执行之
-        Dim str1 As String
+        Dim nodeText As String
         ' Group nodes contain no hyphen, so Split gives one part and nothing runs; a node like
         ' "LINE-直线" gives two parts and sends "_LINE ".
-        str1 = TreeView1.SelectedNode.Text
-        If str1.Split("-"c).Length = 2 Then
+        nodeText = TreeView1.SelectedNode.Text
+        If nodeText.Split("-"c).Length = 2 Then
             Dim doc As Document = Application.DocumentManager.MdiActiveDocument
             ' The leading underscore asks AutoCAD for the global command name, and the trailing
             ' space acts as Enter so the command starts at once.
-            doc.SendStringToExecute("_" & str1.Split("-"c)(0) & " ", False, True, True)
+            doc.SendStringToExecute("_" & nodeText.Split("-"c)(0) & " ", False, True, True)
         End If
 
     End Sub
